@@ -76,9 +76,10 @@ Public Class Form1
             For Each s As String In _
               System.IO.Directory.GetDirectories(MAP_DIR)
                 sFolder = s
-                ' Keeps only the text after the last backslash. For example, "C:\maps\foo" has
-                ' length 11 and its last "\" is at 8, so Right takes 3 characters: "foo".
-                sFolder = Strings.Right(sFolder, Len(sFolder) - InStrRev(sFolder, "\"))
+                ' Keeps only the text after the last directory separator ("\" on Windows, "/" under
+                ' Mono). For example, "C:\maps\foo" has length 11 and its last "\" is at 8, so Right
+                ' takes 3 characters: "foo".
+                sFolder = Strings.Right(sFolder, Len(sFolder) - InStrRev(sFolder, IO.Path.DirectorySeparatorChar))
                 'フォルダ名の書かれたリストボックス
                 ListBox1.Items.Add(sFolder)
             Next s
@@ -139,7 +140,7 @@ Public Class Form1
             For Each s As String In _
               System.IO.Directory.GetDirectories(MAP_DIR)
                 sFolder = s
-                sFolder = Strings.Right(sFolder, Len(sFolder) - InStrRev(sFolder, "\"))
+                sFolder = Strings.Right(sFolder, Len(sFolder) - InStrRev(sFolder, IO.Path.DirectorySeparatorChar))
 
                 If System.Text.RegularExpressions.Regex.IsMatch(sFolder, regexQuery) Then
                     'フォルダ名の書かれたリストボックス
