@@ -1,5 +1,3 @@
-Imports System.Drawing.Imaging
-
 Public Class Form1Tests
     Inherits FormTest
 
