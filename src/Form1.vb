@@ -200,21 +200,32 @@ Public Class Form1
             'MAPのスクリーンショット
             Dim Filepath As String = selectmap_path + "\pic.jpg"
             If Dir(Filepath) <> "" Then
-                Dim InStr As New FileStream(Filepath, FileMode.Open)
-                PictureBox1.Image = Image.FromStream(InStr)
-                InStr.Close()
-                PictureBox1.Show()
-                pic_count = 1
+                ' The image reads its stream for as long as it is shown, so the stream holds the
+                ' file's bytes and stays open. The image it replaces is disposed; a file that is
+                ' no image counts as none.
+                Try
+                    Dim InStr As New MemoryStream(File.ReadAllBytes(Filepath))
+                    Dim Pic = Image.FromStream(InStr)
+                    If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
+                    PictureBox1.Image = Pic
+                    PictureBox1.Show()
+                    pic_count = 1
+                Catch ex As ArgumentException
+                End Try
             End If
 
             ' The bmp is checked after the jpg, so if both exist the bmp is the one shown.
             Filepath = selectmap_path + "\pic.bmp"
             If Dir(Filepath) <> "" Then
-                Dim InStr As New FileStream(Filepath, FileMode.Open)
-                PictureBox1.Image = Image.FromStream(InStr)
-                InStr.Close()
-                PictureBox1.Show()
-                pic_count = 1
+                Try
+                    Dim InStr As New MemoryStream(File.ReadAllBytes(Filepath))
+                    Dim Pic = Image.FromStream(InStr)
+                    If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
+                    PictureBox1.Image = Pic
+                    PictureBox1.Show()
+                    pic_count = 1
+                Catch ex As ArgumentException
+                End Try
             End If
 
             If pic_count = 0 Then
@@ -233,6 +244,10 @@ Public Class Form1
                 TextBox2.Text = "No Comment."
             End If
 
+        Else
+            'PIC,comment
+            TextBox2.Text = ""
+            PictureBox1.Hide()
         End If
     End Sub
 
